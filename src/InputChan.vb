@@ -225,8 +225,10 @@ Public Class InputChan
         Da.Fill(Ds, "sqloutput")
 
         If Ds.Tables("sqloutput").Rows.Count <> 0 Then
-            CKKeyCard = "FAIL"
+            ' RandomCard checks the new code through this Sub, which sets CKKeyCard again, so FAIL
+            ' is set after it.
             RandomCard()
+            CKKeyCard = "FAIL"
         Else
             CKKeyCard = "PASS"
         End If
@@ -366,7 +368,7 @@ Public Class InputChan
             TextBox3.Focus()
         End If
     End Sub
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
 
         If Form1.LockCard = "Y" Then
             Dim strInput As String = InputBox("กรุณาใส่รหัสเพื่อเข้าถึงข้อมูล", "ความปลอดภัย")

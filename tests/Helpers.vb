@@ -30,20 +30,39 @@ Module Helpers
     ''' given.
     ''' </summary>
     Sub Reset(Optional reservations As Integer = 0)
-        Query("DELETE FROM OrchidHistory; DELETE FROM OrchidKeyCard; UPDATE OrchidSetting SET TotalNumber = 50, Reservations = ? WHERE IDCompany = ?", reservations, Form1.IDCompany)
+        Query("DELETE FROM OrchidHistory; DELETE FROM OrchidKeyCard; REPLACE INTO OrchidSetting (IDCompany, TotalNumber, Reservations) VALUES (?, 50, ?)", Form1.IDCompany, reservations)
     End Sub
 
     ''' <summary>
-    ''' Clicks a button and returns the window of the type given that it opened.
+    ''' Clicks a button and returns the window of the type given that it opened. (Mono leaves a
+    ''' window closed while it loads among the open forms, disposed.)
     ''' </summary>
     Function Open(Of T As Form)(button As Button) As T
         button.PerformClick()
         Application.DoEvents()
-        Return Application.OpenForms.OfType(Of T)().Single()
+        Return Application.OpenForms.OfType(Of T)().Single(Function(f) Not f.IsDisposed)
     End Function
 
+    ''' <summary>
+    ''' Raises a control's event as the keyboard or mouse does, through its On... method.
+    ''' </summary>
+    Sub Raise(control As Control, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Lets the windows' timers and messages run for the time given.
+    ''' </summary>
+    Sub Wait(milliseconds As Integer)
+        Dim until As Date = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+    End Sub
+
     Sub CloseAll()
-        For Each window As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        For Each window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed).ToList()
             window.Close()
         Next
     End Sub
@@ -74,17 +93,13 @@ Module Helpers
         Return answered.Count
     End Function
 
-    Function Pdfs() As String()
-        Return If(Directory.Exists(PdfFolder), Directory.GetFiles(PdfFolder, "*.pdf"), {})
-    End Function
-
     ''' <summary>
-    ''' Waits for a PDF that is not among those given to be written whole, and returns its text,
-    ''' a form feed ending each page.
+    ''' Waits for a PDF written whole after the time given (CUPS-PDF names a file after its job's
+    ''' title, so a later job may write over it), and returns its text, a form feed ending each page.
     ''' </summary>
-    Function NewPdf(before As String()) As String
+    Function NewPdf(since As Date) As String
         For attempt As Integer = 1 To 120
-            For Each pdf As String In Pdfs().Except(before)
+            For Each pdf As String In If(Directory.Exists(PdfFolder), Directory.GetFiles(PdfFolder), {}).Where(Function(f) File.GetLastWriteTime(f) >= since)
                 Using poppler As Process = Process.Start(New ProcessStartInfo("pdftotext", """" & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
                     Dim output As String = poppler.StandardOutput.ReadToEnd()
                     poppler.WaitForExit()

@@ -102,7 +102,7 @@ Namespace Microsoft.Reporting.WinForms
             Dim info As XElement = XElement.Parse(deviceInfo)
             Using page As New Bitmap(Inches(info, "PageWidth"), Inches(info, "PageHeight"))
                 page.SetResolution(Dpi, Dpi)
-                Using g As Graphics = Graphics.FromImage(page), font As New Font(FontFamily.GenericSansSerif, 9)
+                Using g As Graphics = Graphics.FromImage(page), font As New Font(FontFamily.GenericSansSerif, Dpi \ 7, GraphicsUnit.Pixel)
                     g.Clear(Color.White)
                     g.TextRenderingHint = TextRenderingHint.SingleBitPerPixelGridFit
                     g.InterpolationMode = InterpolationMode.NearestNeighbor
