@@ -24,7 +24,7 @@ Public Class KEYCARD
 
         ' Shows the ten newest rows (highest id first) for this company, plus rows whose IDCompany
         ' is 'ADMIN'. Rows with Status 'DELETE' are never listed.
-        stlstr = "SELECT top 10 IDCompany, IDGenCode, Status,EndDate  FROM JalveliaKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' order by id desc"
+        stlstr = "SELECT top 10 IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' order by id desc"
 
         Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
         ' OleDb fills each ? by position, so parameters must be added in the same order as the ?
@@ -60,7 +60,7 @@ Public Class KEYCARD
         Dim stlstr As String
 
         ' Same as ShowAll but with no top 10 limit.
-        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM JalveliaKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE'   " & _
+        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE'   " & _
     " order by id desc"
 
         Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
@@ -93,7 +93,7 @@ Public Class KEYCARD
 
         ' The search text is wrapped in % wildcards, so an empty box matches every code. For
         ' example, "12" matches both 1234 and 5120.
-        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM JalveliaDB.JalveliaKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' ) and IDGenCode like '%' + ? + '%'" & _
+        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' ) and IDGenCode like '%' + ? + '%'" & _
     "    order by id desc"
 
         Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
@@ -132,7 +132,7 @@ Public Class KEYCARD
         Dim stlstr As String
 
         ' Same search as ShowAll2, limited to rows with Status 'Monthly'.
-        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM JalveliaDB.JalveliaKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' and Status ='Monthly' ) and IDGenCode like '%' + ? + '%'" & _
+        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' and Status ='Monthly' ) and IDGenCode like '%' + ? + '%'" & _
     "    order by id desc"
         Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
@@ -176,13 +176,13 @@ Public Class KEYCARD
                & DateTimePicker1.Value.Month.ToString & "/" _
                & DateTimePicker1.Value.Day.ToString
             ' SaveDate comes from the database server clock, not the local PC.
-            objCommand = New OleDb.OleDbCommand("INSERT INTO JalveliaKeyCard (IDCompany,IDGenCode,Status, SaveDate,EndDate)  VALUES (?,?,'Monthly',getdate(),? )", objConnect)
+            objCommand = New OleDb.OleDbCommand("INSERT INTO OrchidKeyCard (IDCompany,IDGenCode,Status, SaveDate,EndDate)  VALUES (?,?,'Monthly',getdate(),? )", objConnect)
             objCommand.Parameters.AddWithValue("?", IDCompany)
             objCommand.Parameters.AddWithValue("?", TextBox3.Text)
             objCommand.Parameters.AddWithValue("?", ddd)
         Else
             ' Daily cards are saved without an EndDate.
-            objCommand = New OleDb.OleDbCommand("INSERT INTO JalveliaKeyCard (IDCompany,IDGenCode,Status, SaveDate)  VALUES (?,?,'Daily',getdate())", objConnect)
+            objCommand = New OleDb.OleDbCommand("INSERT INTO OrchidKeyCard (IDCompany,IDGenCode,Status, SaveDate)  VALUES (?,?,'Daily',getdate())", objConnect)
             objCommand.Parameters.AddWithValue("?", IDCompany)
             objCommand.Parameters.AddWithValue("?", TextBox3.Text)
         End If
@@ -321,7 +321,7 @@ Public Class KEYCARD
 
         ' This matches only rows of this company, so a listed 'ADMIN' row is not updated. Every
         ' row of this company with the same code is updated.
-        objCommand = New OleDb.OleDbCommand("UPDATE JalveliaKeyCard SET  EndDate = getdate() WHERE (IDCompany = ? and IDGenCode  =?) ", objConnect)
+        objCommand = New OleDb.OleDbCommand("UPDATE OrchidKeyCard SET  EndDate = getdate() WHERE (IDCompany = ? and IDGenCode  =?) ", objConnect)
         objCommand.Parameters.AddWithValue("?", IDCompany)
         objCommand.Parameters.AddWithValue("?", idcard)
         Try
