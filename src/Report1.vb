@@ -63,7 +63,7 @@ Public Class Report1
                 .Columns(4).HeaderCell.Value = "จ่ายเงิน"
                 .Columns(5).HeaderCell.Value = "ส่วนลด"
                 .Columns(6).HeaderCell.Value = "รหัสส่วนลด"
-                .Columns(7).HeaderCell.Value = "เลขที่ใบเสร็จ"
+                .Columns(8).HeaderCell.Value = "เลขที่ใบเสร็จ"
 
 
             End With
@@ -110,7 +110,7 @@ Public Class Report1
                 .Columns(4).HeaderCell.Value = "จ่ายเงิน"
                 .Columns(5).HeaderCell.Value = "ส่วนลด"
                 .Columns(6).HeaderCell.Value = "รหัสส่วนลด"
-                .Columns(7).HeaderCell.Value = "เลขที่ใบเสร็จ"
+                .Columns(8).HeaderCell.Value = "เลขที่ใบเสร็จ"
 
 
             End With

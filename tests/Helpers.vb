@@ -69,7 +69,7 @@ Module Helpers
 
     ''' <summary>
     ''' Runs the action and answers each modal dialog it raises: a message box with the result
-    ''' given, an input box with the text given. Returns how many dialogs were answered.
+    ''' given, an input box or file dialog with the text given. Returns how many dialogs were answered.
     ''' </summary>
     Function Answering(action As Action, Optional result As DialogResult = DialogResult.OK, Optional input As String = "") As Integer
         Dim answered As New List(Of Form)
@@ -78,7 +78,7 @@ Module Helpers
                 Sub()
                     For Each dialog As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal And Not answered.Contains(f)).ToList()
                         answered.Add(dialog)
-                        Dim box As TextBox = dialog.Controls.OfType(Of TextBox)().FirstOrDefault()
+                        Dim box As Control = dialog.Controls.Cast(Of Control)().FirstOrDefault(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)
                         If box Is Nothing Then
                             dialog.DialogResult = result
                         Else
