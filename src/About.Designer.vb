@@ -29,6 +29,7 @@ Partial Class About
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label9 = New System.Windows.Forms.Label()
         Me.Label8 = New System.Windows.Forms.Label()
+        Me.Button1 = New System.Windows.Forms.Button()
         CType(Me.LogoPictureBox, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         'Label1
@@ -79,11 +80,19 @@ Partial Class About
         Me.Label8.Size = New System.Drawing.Size(128, 15)
         Me.Label8.TabIndex = 25
         Me.Label8.Text = "Sample Developer"
+        'Button1
+        Me.Button1.Location = New System.Drawing.Point(282, 12)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(125, 30)
+        Me.Button1.TabIndex = 30
+        Me.Button1.Text = "ตรวจสอบการอัปเดต"
+        Me.Button1.UseVisualStyleBackColor = True
         'About
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.SystemColors.ControlLightLight
         Me.ClientSize = New System.Drawing.Size(419, 625)
+        Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.WebBrowser1)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.Label9)
@@ -109,4 +118,5 @@ Partial Class About
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Button1 As System.Windows.Forms.Button
 End Class

@@ -1,13 +1,16 @@
 Imports System.Net
 
 Public Class About
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         CheckForUpdates()
 
     End Sub
 
     Public Sub CheckForUpdates()
-        Dim request As HttpWebRequest = WebRequest.Create("https://orchid.vendor-updates.example/download/newestversion.txt")
+        ' The update server's address, before newestversion.txt and Setup.msi, is the UpdateServer
+        ' setting of App.config.
+        Dim server As String = ConfigurationManager.AppSettings("UpdateServer")
+        Dim request As HttpWebRequest = WebRequest.Create(server & "newestversion.txt")
         ' Throws on network failure or an HTTP error status.
         Dim response As HttpWebResponse = request.GetResponse()
         Dim reader As New IO.StreamReader(response.GetResponseStream())
@@ -18,7 +21,7 @@ Public Class About
         ' trailing newlines or extra lines in the file do no harm.
         If NewestVersion.Contains(CurrentVersion) Then
         Else
-            Process.Start("https://orchid.vendor-updates.example/download/Setup.msi")
+            Process.Start(server & "Setup.msi")
         End If
     End Sub
 
