@@ -225,8 +225,7 @@ Public Class InputChan
         Da.Fill(Ds, "sqloutput")
 
         If Ds.Tables("sqloutput").Rows.Count <> 0 Then
-            ' RandomCard checks the new code through this Sub, which sets CKKeyCard again, so FAIL
-            ' is set after it.
+            ' RandomCard runs this check again for the new code, so FAIL is set after it.
             RandomCard()
             CKKeyCard = "FAIL"
         Else

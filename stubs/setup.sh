@@ -10,7 +10,7 @@ packages="mono-complete libgdiplus xvfb xauth mariadb-server cups printer-driver
 dpkg -s $packages >/dev/null 2>&1 || { apt-get update; apt-get install -y $packages; }
 service mariadb start
 service cups start
-until lpstat -r >/dev/null 2>&1; do sleep 1; done
+timeout 60 sh -c 'until lpstat -r >/dev/null 2>&1; do sleep 1; done'
 lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_noopt.ppd
 lpadmin -d PDF
 mariadb <<'SQL'

@@ -6,7 +6,7 @@ Imports MySqlConnector
 ''' the PDF files that the CUPS-PDF printer writes.
 ''' </summary>
 Module Helpers
-    ReadOnly PdfFolder As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+    ReadOnly PdfFolder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
 
     ''' <summary>
     ''' Runs SQL on Orchid's database, the ? markers bound in order, and returns what it selects.
