@@ -15,11 +15,12 @@ Public Class About
         Dim response As HttpWebResponse = request.GetResponse()
         Dim reader As New IO.StreamReader(response.GetResponseStream())
         Dim NewestVersion As String = reader.ReadToEnd
+        response.Close()
         Dim CurrentVersion As String = Application.ProductVersion
 
-        ' Counts as current whenever the running version appears anywhere in the fetched text, so
+        ' Counts as current whenever the running version is a whole line of the fetched text, so
         ' trailing newlines or extra lines in the file do no harm.
-        If NewestVersion.Contains(CurrentVersion) Then
+        If Array.IndexOf(NewestVersion.Split({vbCr, vbLf}, StringSplitOptions.None), CurrentVersion) >= 0 Then
         Else
             Process.Start(server & "Setup.msi")
         End If

@@ -21,19 +21,21 @@ Public Class Printer
         Dim yPos As Single = e.PageSettings.HardMarginY
 
         While Lines.Count > 0
-            Dim text As String = Lines.Dequeue()
-            Dim rectSize As SizeF = e.Graphics.MeasureString(text, _myfont, CType(e.PageSettings.Bounds.Size, SizeF), stringFormat)
+            Dim text As String = Lines.Peek()
             Dim rect As New RectangleF(e.PageSettings.HardMarginX, yPos, e.PageBounds.Width - (e.PageSettings.HardMarginX * 2), e.PageBounds.Height - (e.PageSettings.HardMarginY * 2))
-            e.Graphics.DrawString(text, _myfont, Brushes.Black, rect)
+            Dim rectSize As SizeF = e.Graphics.MeasureString(text, _myfont, rect.Size, stringFormat)
 
-            yPos += rectSize.Height
-
-            ' Setting HasMorePages and returning leaves the remaining lines in the shared queue,
-            ' so the next PrintPage call starts at the top of a new page with them.
-            If yPos > e.PageSettings.Bounds.Height - e.PageSettings.HardMarginY * 2 Then
+            ' A line that would cross the foot of a page that already holds lines stays first in the
+            ' shared queue: setting HasMorePages and returning starts a new page with it at the top.
+            If yPos + rectSize.Height > e.PageSettings.Bounds.Height - e.PageSettings.HardMarginY * 2 AndAlso yPos > e.PageSettings.HardMarginY Then
                 e.HasMorePages = True
                 Return
             End If
+
+            Lines.Dequeue()
+            e.Graphics.DrawString(text, _myfont, Brushes.Black, rect)
+
+            yPos += rectSize.Height
         End While
 
     End Sub

@@ -1,3 +1,4 @@
+Imports System.Drawing.Printing
 Imports System.IO
 Imports System.Net
 
@@ -63,7 +64,8 @@ Public Class AboutAndPrinterTests
 
     <Test>
     Public Sub OnlyAnOlderNewestVersionOpensTheDownload()
-        Assert.IsFalse(DownloadOpened("0.9.0" & vbLf & Application.ProductVersion))
+        ' Orchid's own version: Mono reads Application.ProductVersion off the assembly that asks.
+        Assert.IsFalse(DownloadOpened("0.9.0" & vbLf & FileVersionInfo.GetVersionInfo(GetType(About).Assembly.Location).ProductVersion))
         Assert.IsTrue(DownloadOpened("0.9.0"))
     End Sub
 
@@ -77,12 +79,29 @@ Public Class AboutAndPrinterTests
     <Test>
     Public Sub PrintedTextRunsOverPagesReadably()
         Dim since As Date = Now
-        Printer.Print(String.Join(Environment.NewLine, Enumerable.Range(1, 150).Select(Function(i) "line " & i)))
+        Dim lines As String = String.Join(Environment.NewLine, Enumerable.Range(1, 150).Select(Function(i) "line " & i))
+        Printer.Print(lines)
         Dim text As String = NewPdf(since)
         ' libgdiplus places printed text in points where Windows uses hundredths of an inch, so here
         ' the lines near each full page's foot fall off the paper; the first and last lines stay.
         Assert.AreEqual(2, text.Count(Function(c) c = vbFormFeed))
         StringAssert.Contains("line 1" & vbLf, text)
         StringAssert.Contains("line 150" & vbLf, text)
+
+        ' On preview pages, drawn in one unit, page 1 holds only the lines that fit whole above its foot.
+        Dim document As PrintDocument = CType(GetType(Printer).GetField("prn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), PrintDocument)
+        Dim printing As PrintController = document.PrintController
+        Dim preview As New PreviewPrintController
+        document.PrintController = preview
+        Try
+            Printer.Print(lines)
+        Finally
+            document.PrintController = printing
+        End Try
+        Dim page As Bitmap = CType(preview.GetPreviewPageInfo()(0).Image, Bitmap)
+        Dim inked As Boolean() = Enumerable.Range(0, page.Height).Select(Function(y) Enumerable.Range(0, page.Width).Any(Function(x) page.GetPixel(x, y).R < 255)).ToArray()
+        Dim tops As Integer() = Enumerable.Range(0, page.Height).Where(Function(y) inked(y) AndAlso (y = 0 OrElse Not inked(y - 1))).ToArray()
+        Dim settings As PageSettings = document.DefaultPageSettings
+        Assert.LessOrEqual(settings.HardMarginY + tops.Length * (tops(1) - tops(0)), settings.Bounds.Height - settings.HardMarginY * 2)
     End Sub
 End Class
