@@ -53,7 +53,10 @@ Public Class InputChan
         TextBox3.Focus()
     End Sub
 
-    Sub Inputcar()
+    ''' <summary>
+    ''' Saves the entry, and returns whether it was saved.
+    ''' </summary>
+    Function Inputcar() As Boolean
         Dim Connect As New OleDbConnection(strconnection)
         If Connect.State = ConnectionState.Open Then Connect.Close()
         Connect.ConnectionString = strconnection
@@ -81,6 +84,7 @@ Public Class InputChan
 
             TextBox3.Text = ""
             TextBox3.Focus()
+            Inputcar = True
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถเพิ่มข้อมูลในระบบได้ -1", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             ListBox1.Items.Add(Now.ToLongTimeString & " >> Error : Key Card ถูกใช้แล้ว")
@@ -89,7 +93,8 @@ Public Class InputChan
 
             RandomCard()
         End Try
-    End Sub
+        Connect.Close()
+    End Function
     ''' <summary>
     ''' Same steps as Enter in the code box.
     ''' </summary>
@@ -133,6 +138,7 @@ Public Class InputChan
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถเพิ่มข้อมูลในระบบได้ : -7030", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        Connect.Close()
 
         Call GetsettingNumber()
     End Sub
@@ -148,6 +154,7 @@ Public Class InputChan
         Dim Da As New OleDbDataAdapter(sql, Connect)
         Da.SelectCommand.Parameters.AddWithValue("@IDCompany", If(IDCompany, ""))
         Da.Fill(Ds, "sqloutput")
+        Connect.Close()
 
 
         ' With no setting row for the company the form closes. Because Load calls this first, the
@@ -179,12 +186,14 @@ Public Class InputChan
         ' damaged. GetGraphic(5) draws 5 pixels per module.
         Dim qrCodeData As QRCodeData = qrGenerator.CreateQrCode(urlweb, QRCodeGenerator.ECCLevel.Q)
         Dim qrCode As New QRCode(qrCodeData)
+        Pic.Image?.Dispose()
         Pic.Image = qrCode.GetGraphic(5)
         Dim qrCodeImage As Bitmap = qrCode.GetGraphic(5)
         Dim stream As New IO.MemoryStream
         ' The BMP bytes fill the QRCode table handed to the report as the data source named
         ' ReportData. That name must match the data set in the report.
         qrCodeImage.Save(stream, Imaging.ImageFormat.Bmp)
+        qrCodeImage.Dispose()
 
         ' Export QRCODE
         Dim ReportData As New ReportData
@@ -223,6 +232,7 @@ Public Class InputChan
         Da.SelectCommand.Parameters.AddWithValue("@IDCompany", If(IDCompany, ""))
         Da.SelectCommand.Parameters.AddWithValue("@IDGenCode", TextBox2.Text)
         Da.Fill(Ds, "sqloutput")
+        Connect.Close()
 
         If Ds.Tables("sqloutput").Rows.Count <> 0 Then
             ' RandomCard runs this check again for the new code, so FAIL is set after it.
@@ -248,6 +258,7 @@ Public Class InputChan
         Da.SelectCommand.Parameters.AddWithValue("@IDCompany", If(IDCompany, ""))
         Da.SelectCommand.Parameters.AddWithValue("@IDGenCode", TextBox2.Text)
         Da.Fill(Ds, "sqloutput")
+        Connect.Close()
 
         If Ds.Tables("sqloutput").Rows.Count <> 0 Then
             CardType = Ds.Tables("sqloutput").Rows(0).Item("Status")
@@ -292,10 +303,10 @@ Public Class InputChan
         ' link.
         For i As Integer = 1 To 15
             rand.GetBytes(randomBytes)
-            ' Four random bytes read as UInt32, Mod 35, give an index from 0 to 34, so Substring
-            ' always stays inside input. Example: a value of 100 gives 100 Mod 35 = 30, which
-            ' picks "4".
-            Dim pos As Integer = CInt(BitConverter.ToUInt32(randomBytes, 0) Mod 35UI)
+            ' Four random bytes read as UInt32, Mod 36, give an index from 0 to 35, so Substring
+            ' always stays inside input. Example: a value of 100 gives 100 Mod 36 = 28, which
+            ' picks "2".
+            Dim pos As Integer = CInt(BitConverter.ToUInt32(randomBytes, 0) Mod 36UI)
             Dim x As String = input.Substring(pos, 1)
             builder.Append(x)
         Next
@@ -340,30 +351,35 @@ Public Class InputChan
             ' The plate box stays read-only while the entry is saved and printed, so keystrokes
             ' cannot change the plate mid-save.
             TextBox3.ReadOnly = True
-            ' Both branches save, print and then draw a fresh code. An empty code box gets a code
-            ' first.
-            If TextBox2.Text <> "" Then
-                ListBox1.Items.Add(Now.ToLongTimeString & " > รหัส : " & TextBox2.Text)
-                ListBox1.TopIndex = ListBox1.Items.Count() - 1
-                ListBox1.Items.Add(Now.ToLongTimeString & " > ทะเบียนรถ : " & TextBox3.Text)
-                ListBox1.TopIndex = ListBox1.Items.Count() - 1
-                Call Inputcar()
-                Call report1()
+            ' Both branches save, print and then draw a fresh code; an entry that is not saved gets
+            ' no ticket. An empty code box gets a code first. The plate box is freed again even when
+            ' saving or printing throws.
+            Try
+                If TextBox2.Text <> "" Then
+                    ListBox1.Items.Add(Now.ToLongTimeString & " > รหัส : " & TextBox2.Text)
+                    ListBox1.TopIndex = ListBox1.Items.Count() - 1
+                    ListBox1.Items.Add(Now.ToLongTimeString & " > ทะเบียนรถ : " & TextBox3.Text)
+                    ListBox1.TopIndex = ListBox1.Items.Count() - 1
+                    If Inputcar() Then
+                        Call report1()
+                    End If
 
-                RandomCard()
-                TextBox3.ReadOnly = False
-            Else
-                RandomCard()
-                ListBox1.Items.Add(Now.ToLongTimeString & " > รหัส : " & TextBox2.Text)
-                ListBox1.TopIndex = ListBox1.Items.Count() - 1
-                ListBox1.Items.Add(Now.ToLongTimeString & " > ทะเบียนรถ : " & TextBox3.Text)
-                ListBox1.TopIndex = ListBox1.Items.Count() - 1
-                Call Inputcar()
-                Call report1()
+                    RandomCard()
+                Else
+                    RandomCard()
+                    ListBox1.Items.Add(Now.ToLongTimeString & " > รหัส : " & TextBox2.Text)
+                    ListBox1.TopIndex = ListBox1.Items.Count() - 1
+                    ListBox1.Items.Add(Now.ToLongTimeString & " > ทะเบียนรถ : " & TextBox3.Text)
+                    ListBox1.TopIndex = ListBox1.Items.Count() - 1
+                    If Inputcar() Then
+                        Call report1()
+                    End If
 
-                RandomCard()
+                    RandomCard()
+                End If
+            Finally
                 TextBox3.ReadOnly = False
-            End If
+            End Try
             TextBox3.Focus()
         End If
     End Sub
@@ -456,6 +472,7 @@ Public Class InputChan
                                           ev.PageBounds.Height)
         ev.Graphics.FillRectangle(Brushes.White, adjustedRect)
         ev.Graphics.DrawImage(pageImage, adjustedRect)
+        pageImage.Dispose()
         m_currentPageIndex += 1
         ' One printed page is made for each rendered stream.
         ev.HasMorePages = (m_currentPageIndex < m_streams.Count)

@@ -31,6 +31,7 @@ Public Class KEYCARD
         ' marks appear in the SQL.
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
         Adapter1.Fill(dsShowData, "modelist")
+        objConnect.Close()
         If (dsShowData.Tables("modelist").Rows.Count <> 0) Then
             With DataGridView1
                 .ReadOnly = True
@@ -66,6 +67,7 @@ Public Class KEYCARD
         Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
         Adapter1.Fill(dsShowData, "modelist")
+        objConnect.Close()
         If (dsShowData.Tables("modelist").Rows.Count <> 0) Then
             With DataGridView1
                 .ReadOnly = True
@@ -101,6 +103,7 @@ Public Class KEYCARD
         ' The company must come before the search text to match the ? order.
         Adapter1.SelectCommand.Parameters.AddWithValue("?", TextBox1.Text)
         Adapter1.Fill(dsShowData, "modelist")
+        objConnect.Close()
         ' Label2 shows the match count, including 0. ShowAll3 does not update it.
         Label2.Text = dsShowData.Tables("modelist").Rows.Count
         Dim ii As Integer
@@ -138,6 +141,7 @@ Public Class KEYCARD
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", TextBox1.Text)
         Adapter1.Fill(dsShowData, "modelist")
+        objConnect.Close()
         If (dsShowData.Tables("modelist").Rows.Count <> 0) Then
             With DataGridView1
                 .ReadOnly = True
@@ -193,6 +197,7 @@ Public Class KEYCARD
             ' the typed code is lost.
             MessageBox.Show("ไม่สามารถเพิ่มข้อมูลในระบบได้ " & "-3451" & " : " & objCommand.CommandText, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        objConnect.Close()
         ' Clearing the box raises TextChanged, which disables Button1 until a new code is typed.
         TextBox3.Text = ""
         TextBox3.Focus()
@@ -329,5 +334,6 @@ Public Class KEYCARD
         Catch ex As Exception
             MessageBox.Show("ไม่สามารถเพิ่มข้อมูลในระบบได้ : " & "-7030", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
+        objConnect.Close()
     End Sub
 End Class

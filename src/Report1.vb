@@ -49,6 +49,7 @@ Public Class Report1
         Dim adapters As New OleDbDataAdapter(strSql, connection)
         adapters.SelectCommand.Parameters.AddWithValue("?", If(IDCompany, ""))
         adapters.Fill(datas, "modelist")
+        connection.Close()
         If datas.Tables("modelist").Rows.Count <> 0 Then
             With DataGridView1
                 .ReadOnly = True
@@ -98,6 +99,7 @@ Public Class Report1
         adapters.SelectCommand.Parameters.AddWithValue("?", If(monthselect, ""))
         adapters.SelectCommand.Parameters.AddWithValue("?", If(yearselect, ""))
         adapters.Fill(datas, "modelist")
+        connection.Close()
         If datas.Tables("modelist").Rows.Count <> 0 Then
             With DataGridView1
                 .ReadOnly = True
@@ -194,9 +196,13 @@ Public Class Report1
                 Next
 
             Next
-            workbook.SaveAs(path)
-            workbook.Close()
-            ex.Quit()
+            ' Excel is closed and quit even when saving fails.
+            Try
+                workbook.SaveAs(path)
+            Finally
+                workbook.Close()
+                ex.Quit()
+            End Try
 
             MessageBox.Show("Export to Excel Complete")
 
@@ -225,6 +231,7 @@ Public Class Report1
         adapters.SelectCommand.Parameters.AddWithValue("?", If(yearselect, ""))
 
         adapters.Fill(datas, "modelist")
+        connection.Close()
         If datas.Tables("modelist").Rows.Count <> 0 Then
             If IsDBNull(datas.Tables("modelist").Rows(0)("summoney")) Then
                 Label2.Text = "  ไม่มีข้อมูล  "
@@ -256,6 +263,7 @@ Public Class Report1
         adapters.SelectCommand.Parameters.AddWithValue("?", If(yearselect, ""))
 
         adapters.Fill(datas, "modelist")
+        connection.Close()
         If datas.Tables("modelist").Rows.Count <> 0 Then
             ' COUNT(*) returns 0, not NULL, when no car left that day, so this shows "0 คัน".
             If IsDBNull(datas.Tables("modelist").Rows(0)("summoney")) Then
@@ -288,6 +296,7 @@ Public Class Report1
         adapters.SelectCommand.Parameters.AddWithValue("?", If(yearselect, ""))
 
         adapters.Fill(datas, "modelist")
+        connection.Close()
         If datas.Tables("modelist").Rows.Count <> 0 Then
             If IsDBNull(datas.Tables("modelist").Rows(0)("summoney")) Then
                 Label8.Text = "  ไม่มีข้อมูล  "

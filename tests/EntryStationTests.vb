@@ -1,10 +1,12 @@
 Public Class EntryStationTests
     Private main As Form1
     Private station As InputChan
+    Private held As Integer
 
     <SetUp>
     Public Sub OpenStation()
         Reset()
+        held = Connections()
         main = New Form1
         main.Show()
         station = Open(Of InputChan)(main.Button1)
@@ -14,6 +16,8 @@ Public Class EntryStationTests
     Public Sub CloseWindows()
         Form1.LockCard = ConfigurationManager.AppSettings("LockCard")
         CloseAll()
+        ' Each step closes its connection again: at most the one a save holds beside it stays pooled.
+        Assert.LessOrEqual(Connections(), held + 1, "connections left open")
     End Sub
 
     Private Function Entries() As DataTable
@@ -81,6 +85,17 @@ Public Class EntryStationTests
         Assert.IsNotNull(station.Pic.Image)
         Assert.AreNotEqual(code, station.TextBox2.Text)
         StringAssert.EndsWith(vbFormFeed, NewPdf(before))
+    End Sub
+
+    <Test>
+    Public Sub AnEntryThatFailsPrintsNoTicketAndFreesThePlateBox()
+        station.TextBox3.Text = New String("1"c, 51)
+        Assert.AreEqual(1, Answering(Sub() Raise(station.TextBox3, "OnKeyDown", New KeyEventArgs(Keys.Return))))
+        Assert.IsEmpty(Entries().Rows)
+        Assert.IsNull(station.Pic.Image)
+        GetType(InputChan).GetField("strconnection", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(station, Form1.strconnection & ";Password=wrong")
+        Assert.Throws(Of Reflection.TargetInvocationException)(Sub() Raise(station.TextBox3, "OnKeyDown", New KeyEventArgs(Keys.Return)))
+        Assert.IsFalse(station.TextBox3.ReadOnly)
     End Sub
 
     <Test>

@@ -61,6 +61,14 @@ Module Helpers
         Loop
     End Sub
 
+    ''' <summary>
+    ''' The sessions Orchid's database user holds on the server (a user without the PROCESS privilege
+    ''' sees its own alone): the pool's idle ones, and one for each connection left open.
+    ''' </summary>
+    Function Connections() As Integer
+        Return CInt(Query("SELECT COUNT(*) FROM information_schema.PROCESSLIST").Rows(0)(0))
+    End Function
+
     Sub CloseAll()
         For Each window As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) Not f.IsDisposed).ToList()
             window.Close()

@@ -1,5 +1,6 @@
 Public Class KeyCardTests
     Private screen As KEYCARD
+    Private held As Integer
 
     <SetUp>
     Public Sub OpenScreen()
@@ -8,6 +9,7 @@ Public Class KeyCardTests
         For code As Integer = 100001 To 100011
             Query("INSERT INTO OrchidKeyCard (IDCompany, IDGenCode, Status) VALUES (?, ?, 'Daily')", Form1.IDCompany, code)
         Next
+        held = Connections()
         screen = New KEYCARD
         screen.Show()
     End Sub
@@ -15,6 +17,7 @@ Public Class KeyCardTests
     <TearDown>
     Public Sub CloseWindows()
         CloseAll()
+        Assert.LessOrEqual(Connections(), held + 1, "connections left open")
     End Sub
 
     Private Function Listed() As String()
