@@ -106,10 +106,7 @@ Public Class KEYCARD
         objConnect.Close()
         ' Label2 shows the match count, including 0. ShowAll3 does not update it.
         Label2.Text = dsShowData.Tables("modelist").Rows.Count
-        Dim ii As Integer
-        ii = 0
-        ii = dsShowData.Tables("modelist").Rows.Count
-        If (ii <> 0) Then
+        If (dsShowData.Tables("modelist").Rows.Count <> 0) Then
             With DataGridView1
                 .ReadOnly = True
                 .DataSource = dsShowData.Tables("modelist")
@@ -165,12 +162,6 @@ Public Class KEYCARD
             .ConnectionString = strconnection
             .Open()
         End With
-
-        Dim strCmd As String
-
-        strCmd = "dssss"
-        Dim IDGenCode As String
-        IDGenCode = TextBox3.Text
 
         Dim objCommand As OleDb.OleDbCommand
         If RadioButton2.Checked Then
