@@ -268,8 +268,8 @@ Public Class InputChan
                 Dim counter As Integer
                 ' The current date comes from getdate() on the database server, so expiry follows
                 ' the server clock, not this station's clock.
-                date1 = CDate(CStr(Ds.Tables("sqloutput").Rows(0).Item("datenow1")))
-                date2 = CDate(CStr(Ds.Tables("sqloutput").Rows(0).Item("EndDate")))
+                date1 = CDate(Ds.Tables("sqloutput").Rows(0).Item("datenow1"))
+                date2 = CDate(Ds.Tables("sqloutput").Rows(0).Item("EndDate"))
                 ' DateDiff counts day boundaries. With now on the 10th, an EndDate of the 15th
                 ' gives 5, which warns but still passes. An EndDate of the 9th gives -1, which
                 ' fails.

@@ -132,15 +132,14 @@ Public Class Report1
         ' The en-US culture keeps the year Gregorian. The th-TH culture uses the Thai Buddhist
         ' calendar, so it would give 2567 instead of 2024.
         Dim cultureInfo As New CultureInfo("en-US")
-        dateEng = Convert.ToDateTime(DateTimePicker1.Value, cultureInfo)
+        dateEng = DateTimePicker1.Value
         ' "dd" and "MM" are zero-padded, for example "05" and "03".
         dayselect = dateEng.ToString("dd", cultureInfo)
         monthselect = dateEng.ToString("MM", cultureInfo)
         yearselect = dateEng.ToString("yyyy", cultureInfo)
         ' The date is shown to the user in the Thai calendar.
         Dim cultureInfo1 As New CultureInfo("th-TH")
-        Dim dateTH As Date = Convert.ToDateTime(DateTimePicker1.Value, cultureInfo1)
-        Label7.Text = dateTH.ToString("dd MMM yyyy", cultureInfo1)
+        Label7.Text = DateTimePicker1.Value.ToString("dd MMM yyyy", cultureInfo1)
         ShowAll1()
         incometoday()
         outcar()
