@@ -21,7 +21,7 @@ Public Class InputChan
     Dim CardType As String
     Dim m_currentPageIndex As Integer
     Dim m_streams As IList(Of Stream)
-    Dim print1P As String
+    Dim deviceInfo As String
     Dim urlweb As String
     Dim LicensePlate As String
     Private gen2 As New Random
@@ -291,8 +291,6 @@ Public Class InputChan
     End Sub
 
     Sub RandomCard()
-        Randomize()
-        keyshort = CInt(Int(100000000 * Rnd() + 1))
         ' Next excludes its upper bound, so keyshort is always six digits, from 100000 to 999999.
         keyshort = gen2.Next(100000, 1000000).ToString()
         Dim input As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
@@ -307,8 +305,7 @@ Public Class InputChan
             ' always stays inside input. Example: a value of 100 gives 100 Mod 36 = 28, which
             ' picks "2".
             Dim pos As Integer = CInt(BitConverter.ToUInt32(randomBytes, 0) Mod 36UI)
-            Dim x As String = input.Substring(pos, 1)
-            builder.Append(x)
+            builder.Append(input.Substring(pos, 1))
         Next
         keylong = builder.ToString
 
@@ -435,8 +432,7 @@ Public Class InputChan
 
     Private Sub Export(ByVal report As LocalReport)
         ' EMF pages are 2 inches wide and 9 inches tall with no margins.
-        print1P = "<DeviceInfo><OutputFormat>EMF</OutputFormat><PageWidth>2in</PageWidth><PageHeight>9in</PageHeight><MarginTop>0in</MarginTop><MarginLeft>0in</MarginLeft><MarginRight>0in</MarginRight><MarginBottom>0in</MarginBottom></DeviceInfo>"
-        Dim deviceInfo As String = print1P
+        deviceInfo = "<DeviceInfo><OutputFormat>EMF</OutputFormat><PageWidth>2in</PageWidth><PageHeight>9in</PageHeight><MarginTop>0in</MarginTop><MarginLeft>0in</MarginLeft><MarginRight>0in</MarginRight><MarginBottom>0in</MarginBottom></DeviceInfo>"
         m_streams = New List(Of Stream)()
         Dim warnings As Warning()
         report.Render("Image", deviceInfo, AddressOf CreateStream, warnings)
