@@ -326,8 +326,8 @@ Public Class InputChan
     End Sub
 
     Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox3.KeyPress
-        ' Only digits and backspace, Chr(8), are let through from the keyboard.
-        If Not IsNumeric(e.KeyChar) And e.KeyChar <> Chr(8) Then
+        ' Only digits and backspace are let through from the keyboard.
+        If Not IsNumeric(e.KeyChar) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
@@ -337,7 +337,7 @@ Public Class InputChan
     End Sub
 
     Private Sub TextBox2_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox2.KeyPress
-        If Not IsNumeric(e.KeyChar) And e.KeyChar <> Chr(8) Then
+        If Not IsNumeric(e.KeyChar) And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub

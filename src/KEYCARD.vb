@@ -207,8 +207,8 @@ Public Class KEYCARD
     End Sub
 
     Private Sub TextBox3_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox3.KeyPress
-        ' Only digit keys and backspace (Chr(8)) are accepted while typing.
-        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = Chr(8) Then
+        ' Only digit keys and backspace are accepted while typing.
+        If Not IsNumeric(e.KeyChar) And Not e.KeyChar = ControlChars.Back Then
             e.Handled = True
         End If
     End Sub
@@ -289,7 +289,7 @@ Public Class KEYCARD
         Label2.Text = sta
         ' Only monthly cards can be cancelled. Daily rows do nothing on double-click.
         If sta = "Monthly" Then
-            Dim result As DialogResult = MessageBox.Show("การยกเลิกคีย์การ์ดจะไม่สามารถกู้ข้อมูลกลับมาได้" & Chr(13) + Chr(10) & "คุณต้องการยกเลิกคีย์การ์ด  ** " + idcard + " **  ใช่หรือไม่ ?", "ยกเลิกคีย์การ์ด", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            Dim result As DialogResult = MessageBox.Show("การยกเลิกคีย์การ์ดจะไม่สามารถกู้ข้อมูลกลับมาได้" & vbCrLf & "คุณต้องการยกเลิกคีย์การ์ด  ** " + idcard + " **  ใช่หรือไม่ ?", "ยกเลิกคีย์การ์ด", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
             If result = DialogResult.Yes Then
 

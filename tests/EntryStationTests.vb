@@ -58,10 +58,10 @@ Public Class EntryStationTests
 
     <Test>
     Public Sub ThePlateTakesDigitsAndBackspaceOnly()
-        For Each key As Char In "a-7" & Chr(8)
+        For Each key As Char In "a-7" & ControlChars.Back
             Dim e As New KeyPressEventArgs(key)
             Raise(station.TextBox3, "OnKeyPress", e)
-            Assert.AreEqual(Not Char.IsDigit(key) And key <> Chr(8), e.Handled, "key " & AscW(key))
+            Assert.AreEqual(Not Char.IsDigit(key) And key <> ControlChars.Back, e.Handled, "key " & AscW(key))
         Next
     End Sub
 
