@@ -17,14 +17,14 @@ Public Class InputChan
     Dim IDGenCode As String
     Dim UserLogin As String = Form1.NameLogin
     Dim CKKeyCard As String
-    Dim CKKeyCard1 As String
+    Dim CKKeyCardValid As String
     Dim CardType As String
     Dim m_currentPageIndex As Integer
     Dim m_streams As IList(Of Stream)
     Dim deviceInfo As String
     Dim urlweb As String
     Dim LicensePlate As String
-    Private gen2 As New Random
+    Private shortCodeGenerator As New Random
     Public keyshort As String
     Public keylong As String
     Public TableNumber As String
@@ -101,8 +101,8 @@ Public Class InputChan
     Sub keydown1()
         ListBox1.Items.Add(Now.ToLongTimeString & " : Key CARD = " & TextBox2.Text)
         ListBox1.TopIndex = ListBox1.Items.Count() - 1
-        Call CheckKeyCard1()
-        If CKKeyCard1 = "PASS" Then
+        Call CheckKeyCardValid()
+        If CKKeyCardValid = "PASS" Then
             Call CheckKeyCard()
             If CKKeyCard = "PASS" Then
                 Inputcar()
@@ -170,7 +170,7 @@ Public Class InputChan
 
     End Sub
 
-    Sub report1()
+    Sub PrintTicket()
         ReportViewer1.RefreshReport()
         urlweb = "https://www.parking.example/orchid/checkid.php?GoldKey=" & keylong
         Dim p1 As New ReportParameter("CustomersNumber", TextBox1.Text)
@@ -247,7 +247,7 @@ Public Class InputChan
     ''' Looks the code up in OrchidKeyCard for this company or ADMIN, ignoring DELETE rows. CardType
     ''' comes from the Status column. Only a Monthly card has its EndDate checked.
     ''' </summary>
-    Sub CheckKeyCard1()
+    Sub CheckKeyCardValid()
         Dim Connect As New OleDbConnection(strconnection)
         If Connect.State = ConnectionState.Open Then Connect.Close()
         Connect.ConnectionString = strconnection
@@ -262,7 +262,7 @@ Public Class InputChan
 
         If Ds.Tables("sqloutput").Rows.Count <> 0 Then
             CardType = Ds.Tables("sqloutput").Rows(0).Item("Status")
-            CKKeyCard1 = "PASS"
+            CKKeyCardValid = "PASS"
             If CardType = "Monthly" Then
                 Dim date1, date2 As Date
                 Dim counter As Integer
@@ -282,17 +282,17 @@ Public Class InputChan
                 If counter < 0 Then
                     MessageBox.Show("ERROR : คีย์การ์ดรายเดือนหมดอายุ", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     ListBox1.Items.Add(Now.ToLongTimeString & " >> Error : คีย์การ์ดรายเดือนหมดอายุ : " & date2.ToString)
-                    CKKeyCard1 = "FAIL"
+                    CKKeyCardValid = "FAIL"
                 End If
             End If
         Else
-            CKKeyCard1 = "FAIL"
+            CKKeyCardValid = "FAIL"
         End If
     End Sub
 
     Sub RandomCard()
         ' Next excludes its upper bound, so keyshort is always six digits, from 100000 to 999999.
-        keyshort = gen2.Next(100000, 1000000).ToString()
+        keyshort = shortCodeGenerator.Next(100000, 1000000).ToString()
         Dim input As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ0123456789"
         Dim rand As System.Security.Cryptography.RandomNumberGenerator = System.Security.Cryptography.RandomNumberGenerator.Create()
         Dim randomBytes(3) As Byte
@@ -358,7 +358,7 @@ Public Class InputChan
                     ListBox1.Items.Add(Now.ToLongTimeString & " > ทะเบียนรถ : " & TextBox3.Text)
                     ListBox1.TopIndex = ListBox1.Items.Count() - 1
                     If Inputcar() Then
-                        Call report1()
+                        Call PrintTicket()
                     End If
 
                     RandomCard()
@@ -369,7 +369,7 @@ Public Class InputChan
                     ListBox1.Items.Add(Now.ToLongTimeString & " > ทะเบียนรถ : " & TextBox3.Text)
                     ListBox1.TopIndex = ListBox1.Items.Count() - 1
                     If Inputcar() Then
-                        Call report1()
+                        Call PrintTicket()
                     End If
 
                     RandomCard()
@@ -407,8 +407,8 @@ Public Class InputChan
         If e.KeyData = Keys.Return Then
             ListBox1.Items.Add(Now.ToLongTimeString & " : Key CARD = " & TextBox2.Text)
             ListBox1.TopIndex = ListBox1.Items.Count() - 1
-            Call CheckKeyCard1()
-            If CKKeyCard1 = "PASS" Then
+            Call CheckKeyCardValid()
+            If CKKeyCardValid = "PASS" Then
                 Call CheckKeyCard()
                 If CKKeyCard = "PASS" Then
                     Inputcar()
