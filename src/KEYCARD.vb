@@ -4,14 +4,14 @@ Public Class KEYCARD
     Dim idcard As String
 
     Private Sub KEYCARD_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ShowAll()
+        ShowNewestCards()
         ' The default end date is thirty days from now. It only matters once the monthly option is
         ' picked, because the daily option disables the picker.
         DateTimePicker1.Value = Date.Now() + TimeSpan.FromDays(30)
 
     End Sub
 
-    Sub ShowAll()
+    Sub ShowNewestCards()
 
         Dim objConnect As New OleDb.OleDbConnection(strconnection)
         With objConnect
@@ -20,13 +20,13 @@ Public Class KEYCARD
             .Open()
         End With
         Dim dsShowData As New DataSet
-        Dim stlstr As String
+        Dim strSql As String
 
         ' Shows the ten newest rows (highest id first) for this company, plus rows whose IDCompany
         ' is 'ADMIN'. Rows with Status 'DELETE' are never listed.
-        stlstr = "SELECT top 10 IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' order by id desc"
+        strSql = "SELECT top 10 IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' order by id desc"
 
-        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
+        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(strSql, objConnect)
         ' OleDb fills each ? by position, so parameters must be added in the same order as the ?
         ' marks appear in the SQL.
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
@@ -49,7 +49,7 @@ Public Class KEYCARD
         End If
 
     End Sub
-    Sub ShowAll1()
+    Sub ShowAllCards()
 
         Dim objConnect As New OleDb.OleDbConnection(strconnection)
         With objConnect
@@ -58,13 +58,13 @@ Public Class KEYCARD
             .Open()
         End With
         Dim dsShowData As New DataSet
-        Dim stlstr As String
+        Dim strSql As String
 
-        ' Same as ShowAll but with no top 10 limit.
-        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE'   " & _
+        ' Same as ShowNewestCards but with no top 10 limit.
+        strSql = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where (IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE'   " & _
     " order by id desc"
 
-        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
+        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(strSql, objConnect)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
         Adapter1.Fill(dsShowData, "modelist")
         objConnect.Close()
@@ -82,7 +82,7 @@ Public Class KEYCARD
         End If
 
     End Sub
-    Sub ShowAll2()
+    Sub SearchCards()
 
         Dim objConnect As New OleDb.OleDbConnection(strconnection)
         With objConnect
@@ -91,20 +91,20 @@ Public Class KEYCARD
             .Open()
         End With
         Dim dsShowData As New DataSet
-        Dim stlstr As String
+        Dim strSql As String
 
         ' The search text is wrapped in % wildcards, so an empty box matches every code. For
         ' example, "12" matches both 1234 and 5120.
-        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' ) and IDGenCode like '%' + ? + '%'" & _
+        strSql = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' ) and IDGenCode like '%' + ? + '%'" & _
     "    order by id desc"
 
-        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
+        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(strSql, objConnect)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
         ' The company must come before the search text to match the ? order.
         Adapter1.SelectCommand.Parameters.AddWithValue("?", TextBox1.Text)
         Adapter1.Fill(dsShowData, "modelist")
         objConnect.Close()
-        ' Label2 shows the match count, including 0. ShowAll3 does not update it.
+        ' Label2 shows the match count, including 0. SearchMonthlyCards does not update it.
         Label2.Text = dsShowData.Tables("modelist").Rows.Count
         If (dsShowData.Tables("modelist").Rows.Count <> 0) Then
             With DataGridView1
@@ -120,7 +120,7 @@ Public Class KEYCARD
         End If
 
     End Sub
-    Sub ShowAll3()
+    Sub SearchMonthlyCards()
 
         Dim objConnect As New OleDb.OleDbConnection(strconnection)
         With objConnect
@@ -129,12 +129,12 @@ Public Class KEYCARD
             .Open()
         End With
         Dim dsShowData As New DataSet
-        Dim stlstr As String
+        Dim strSql As String
 
-        ' Same search as ShowAll2, limited to rows with Status 'Monthly'.
-        stlstr = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' and Status ='Monthly' ) and IDGenCode like '%' + ? + '%'" & _
+        ' Same search as SearchCards, limited to rows with Status 'Monthly'.
+        strSql = "SELECT  IDCompany, IDGenCode, Status,EndDate  FROM OrchidKeyCard where ((IDCompany =? or IDCompany  ='ADMIN') and Status <> 'DELETE' and Status ='Monthly' ) and IDGenCode like '%' + ? + '%'" & _
     "    order by id desc"
-        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(stlstr, objConnect)
+        Dim Adapter1 As New System.Data.OleDb.OleDbDataAdapter(strSql, objConnect)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", IDCompany)
         Adapter1.SelectCommand.Parameters.AddWithValue("?", TextBox1.Text)
         Adapter1.Fill(dsShowData, "modelist")
@@ -167,14 +167,14 @@ Public Class KEYCARD
         If RadioButton2.Checked Then
             ' Builds the end date as year/month/day with no zero padding. For example, month 3 and
             ' day 5 end in "/3/5".
-            Dim ddd As String = DateTimePicker1.Value.Year.ToString & "/" _
+            Dim endDate As String = DateTimePicker1.Value.Year.ToString & "/" _
                & DateTimePicker1.Value.Month.ToString & "/" _
                & DateTimePicker1.Value.Day.ToString
             ' SaveDate comes from the database server clock, not the local PC.
             objCommand = New OleDb.OleDbCommand("INSERT INTO OrchidKeyCard (IDCompany,IDGenCode,Status, SaveDate,EndDate)  VALUES (?,?,'Monthly',getdate(),? )", objConnect)
             objCommand.Parameters.AddWithValue("?", IDCompany)
             objCommand.Parameters.AddWithValue("?", TextBox3.Text)
-            objCommand.Parameters.AddWithValue("?", ddd)
+            objCommand.Parameters.AddWithValue("?", endDate)
         Else
             ' Daily cards are saved without an EndDate.
             objCommand = New OleDb.OleDbCommand("INSERT INTO OrchidKeyCard (IDCompany,IDGenCode,Status, SaveDate)  VALUES (?,?,'Daily',getdate())", objConnect)
@@ -192,7 +192,7 @@ Public Class KEYCARD
         ' Clearing the box raises TextChanged, which disables Button1 until a new code is typed.
         TextBox3.Text = ""
         TextBox3.Focus()
-        ShowAll()
+        ShowNewestCards()
 
 
     End Sub
@@ -238,10 +238,10 @@ Public Class KEYCARD
         ' nothing runs here.
         If e.KeyData = Keys.Enter Then
             If RadioButton3.Checked Then
-                ShowAll2()
+                SearchCards()
             End If
             If RadioButton4.Checked Then
-                ShowAll3()
+                SearchMonthlyCards()
             End If
 
         End If
@@ -253,7 +253,7 @@ Public Class KEYCARD
     Private Sub RadioButton5_CheckedChanged(sender As Object, e As EventArgs) Handles RadioButton5.CheckedChanged
         If RadioButton5.Checked Then
             TextBox1.Enabled = False
-            ShowAll1()
+            ShowAllCards()
 
         End If
     End Sub
@@ -262,7 +262,7 @@ Public Class KEYCARD
         If RadioButton4.Checked Then
             TextBox1.Enabled = True
             ' Switching to the monthly filter searches straight away using the current box text.
-            ShowAll3()
+            SearchMonthlyCards()
         End If
     End Sub
 
@@ -284,11 +284,11 @@ Public Class KEYCARD
         If DataGridView1.Item(0, DataGridView1.CurrentRow.Index).Value Is DBNull.Value Then Exit Sub
         ' idcard must be set here before SaveDelCard runs, because SaveDelCard reads it.
         idcard = DataGridView1.Item(1, DataGridView1.CurrentRow.Index).Value
-        Dim sta As String = DataGridView1.Item(2, DataGridView1.CurrentRow.Index).Value
+        Dim status As String = DataGridView1.Item(2, DataGridView1.CurrentRow.Index).Value
         ' This overwrites the search count in Label2 with the row's status.
-        Label2.Text = sta
+        Label2.Text = status
         ' Only monthly cards can be cancelled. Daily rows do nothing on double-click.
-        If sta = "Monthly" Then
+        If status = "Monthly" Then
             Dim result As DialogResult = MessageBox.Show("การยกเลิกคีย์การ์ดจะไม่สามารถกู้ข้อมูลกลับมาได้" & vbCrLf & "คุณต้องการยกเลิกคีย์การ์ด  ** " + idcard + " **  ใช่หรือไม่ ?", "ยกเลิกคีย์การ์ด", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
 
             If result = DialogResult.Yes Then
@@ -296,7 +296,7 @@ Public Class KEYCARD
 
                 SaveDelCard()
 
-                ShowAll()
+                ShowNewestCards()
 
             End If
 
