@@ -29,13 +29,13 @@ Public Class Report1
     ''' This has no Handles clause, so the button click runs Button1_Click_1 instead.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs)
-        ShowAll()
+        ShowRecent()
 
     End Sub
     ''' <summary>
     ''' Lists the company's 100 most recent entries, with no date filter.
     ''' </summary>
-    Sub ShowAll()
+    Sub ShowRecent()
         Dim connection As New OleDbConnection(strconnection)
         With connection
             If .State = ConnectionState.Open Then .Close()
@@ -77,7 +77,7 @@ Public Class Report1
     ''' <summary>
     ''' Lists every row where the car either entered or left on the picked day, newest entry first.
     ''' </summary>
-    Sub ShowAll1()
+    Sub ShowDay()
         Dim connection As New OleDbConnection(strconnection)
         With connection
             If .State = ConnectionState.Open Then .Close()
@@ -140,7 +140,7 @@ Public Class Report1
         ' The date is shown to the user in the Thai calendar.
         Dim cultureInfo1 As New CultureInfo("th-TH")
         Label7.Text = DateTimePicker1.Value.ToString("dd MMM yyyy", cultureInfo1)
-        ShowAll1()
+        ShowDay()
         incometoday()
         outcar()
         incar()
@@ -158,14 +158,14 @@ Public Class Report1
             save.FilterIndex = 1
             Dim path As String = save.FileName
 
-            Dim ex As New Microsoft.Office.Interop.Excel.Application
-            If ex Is Nothing Then
+            Dim excel As New Microsoft.Office.Interop.Excel.Application
+            If excel Is Nothing Then
                 MessageBox.Show("Excel is not Install.")
 
                 Return
             End If
-            Dim objetMissing = System.Reflection.Missing.Value
-            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = ex.Workbooks.Add(objetMissing)
+            Dim missing = System.Reflection.Missing.Value
+            Dim workbook As Microsoft.Office.Interop.Excel.Workbook = excel.Workbooks.Add(missing)
             Dim worksheet As Microsoft.Office.Interop.Excel.Worksheet = workbook.Sheets("sheet1")
 
             Dim ColumnsCount As Integer
@@ -200,7 +200,7 @@ Public Class Report1
                 workbook.SaveAs(path)
             Finally
                 workbook.Close()
-                ex.Quit()
+                excel.Quit()
             End Try
 
             MessageBox.Show("Export to Excel Complete")
